@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class AutoDiscoverConfiguration
-    Inherits CylaTia.Forms.AdvancedConfigurationSection
+    Inherits AdvancedConfigurationSection
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
