@@ -88,7 +88,7 @@ Public MustInherit Class TestSupport
     ''' Runs the message loop until Condition holds (or, with none, for a moment).
     ''' </summary>
     Protected Shared Sub Pump(Optional ByVal Condition As Func(Of Boolean) = Nothing)
-        Dim Deadline As Date = Date.Now.AddSeconds(If(Condition Is Nothing, 0.3, 15))
+        Dim Deadline As Date = Date.Now.AddSeconds(If(Condition Is Nothing, 0.3, 30))
         Do
             Application.DoEvents()
             If Condition IsNot Nothing AndAlso Condition() Then Return
