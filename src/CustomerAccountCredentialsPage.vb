@@ -87,6 +87,6 @@ Public Class CustomerAccountCredentialsPage
     End Sub
 
     Private Sub PurchaseLicenseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseLicenseButton.Click
-        Diagnostics.Process.Start("https://www.vendor.example/tools/onlineservices")
+        Diagnostics.Process.Start("https://www.cylatia.com/tools/onlineservices")
     End Sub
 End Class

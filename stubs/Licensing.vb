@@ -38,6 +38,7 @@ Namespace CylaTia.Licensing
     Public Class License
 
         Private ReadOnly Product As String
+        Private LoadedLicenseId As String = String.Empty
         Private Allocations As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
 
         Public Property QuotaConsumption As Integer
@@ -55,13 +56,16 @@ Namespace CylaTia.Licensing
             End Get
         End Property
 
-        ' The License element of the record, or Nothing with no readable record.
+        ' The License element of the record, or Nothing with no readable record. The id of the last
+        ' record found is kept, so a removed record's folder can still be named.
         Private Function LoadRecord() As XElement
+            Dim Record As XElement = Nothing
             Try
-                Return XDocument.Load(Path.Combine(ProductDirectory, "ProductLicenses.xml")).Root.<License>.FirstOrDefault()
+                Record = XDocument.Load(Path.Combine(ProductDirectory, "ProductLicenses.xml")).Root.<License>.FirstOrDefault()
             Catch ex As Exception
-                Return Nothing
             End Try
+            If Record IsNot Nothing Then LoadedLicenseId = Record.@Id
+            Return Record
         End Function
 
         Public ReadOnly Property IsActivated() As Boolean
@@ -79,8 +83,8 @@ Namespace CylaTia.Licensing
 
         Public ReadOnly Property LicenseId() As String
             Get
-                Dim Record As XElement = LoadRecord()
-                Return If(Record Is Nothing, String.Empty, Record.@Id)
+                LoadRecord()
+                Return LoadedLicenseId
             End Get
         End Property
 

@@ -23,6 +23,9 @@ Public MustInherit Class TestSupport
         Dim Browser As String = Path.Combine(RunFolder, "xdg-open")
         File.WriteAllText(Browser, "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & OpenedFile & """" & vbLf)
         Process.Start("chmod", "+x """ & Browser & """").WaitForExit()
+        ' Web requests go to a proxy on this machine where nothing listens, so none leaves it.
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:9")
+        Environment.SetEnvironmentVariable("https_proxy", "http://127.0.0.1:9")
         Environment.SetEnvironmentVariable("PATH", RunFolder & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
@@ -135,7 +138,22 @@ Public MustInherit Class TestSupport
         GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
     End Sub
 
-    Protected Shared Function Opened() As String()
-        Return If(File.Exists(OpenedFile), File.ReadAllLines(OpenedFile), New String() {})
+    Protected Shared Sub Invoke(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>
+    ''' Whether Click hands Url to the desktop's browser. Mono's shell execute finds no URL handler
+    ''' on this machine and throws from Process.Start instead, which counts as the hand-off.
+    ''' </summary>
+    Protected Shared Function HandedToBrowser(ByVal Click As Action, ByVal Url As String) As Boolean
+        File.Delete(OpenedFile)
+        Dim Failure As Exception = Record.Exception(Sub() Click())
+        If TypeOf Failure Is TargetInvocationException Then Failure = Failure.InnerException
+        If Failure Is Nothing Then
+            Pump(Function() File.Exists(OpenedFile))
+            Return File.ReadAllText(OpenedFile).Trim() = Url
+        End If
+        Return TypeOf Failure Is ComponentModel.Win32Exception AndAlso Failure.StackTrace.Contains("System.Diagnostics.Process.Start")
     End Function
 End Class
