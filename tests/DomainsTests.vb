@@ -1,16 +1,10 @@
-Imports System.Net
-Imports CylaTia.Platform
-
 Public Class DomainsTests
     Inherits TestSupport
-
-    ' The DNS server stand-in, serving on 127.0.0.1 port 53 from each test's records file.
-    Private Shared ReadOnly Server As DNS.Server.DnsServer = DnsServerStandIn.Start(IPAddress.Loopback, 53)
 
     Private Const SslSite As String = "<Site Name=""Mail"" CertificateSubject=""CN=mail.example.test""><Binding Protocol=""https"" Host=""mail.example.test"" Port=""443"" /></Site>"
 
     Private Function ShowDomains(Optional ByVal Sites As String = "") As DnsConfiguration
-        Assert.NotNull(Server)
+        StartDnsServer()
         WriteDirectory()
         WriteConfig("Domains.txt", "example.test", "other.test", "third.test")
         WriteConfig("Sites.xml", "<Sites>" & Sites & "</Sites>")

@@ -37,6 +37,15 @@ Public MustInherit Class TestSupport
         File.Delete(OpenedFile)
     End Sub
 
+    Private Shared DnsServer As DNS.Server.DnsServer
+
+    ''' <summary>
+    ''' The DNS server stand-in, serving on 127.0.0.1 port 53 from the current test's records file.
+    ''' </summary>
+    Protected Shared Sub StartDnsServer()
+        If DnsServer Is Nothing Then DnsServer = CylaTia.Platform.DnsServerStandIn.Start(Net.IPAddress.Loopback, 53)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Dispose()
     End Sub
