@@ -7,35 +7,11 @@
 ' "" and -1 in a search field mean any value; only Name (postoffice) and Postoffice (mailbox) filter.
 Namespace CylaTia.Administration
 
-    Friend Module DirectoryFiles
-
-        ' The records of one file, each split at tabs; a missing file holds none.
-        Public Function ReadRecords(ByVal FileName As String) As List(Of String())
-            Dim Records As New List(Of String())
-            Dim FilePath As String = Path.Combine(modConfig.GetMailConfigDirectory(""), FileName)
-            If File.Exists(FilePath) Then
-                For Each Line As String In File.ReadAllLines(FilePath)
-                    If Line.Trim().Length > 0 Then Records.Add(Line.Trim().Split(ControlChars.Tab))
-                Next
-            End If
-            Return Records
-        End Function
-
-        ' The index of the first record from Start whose field equals Filter, or -1; an empty Filter
-        ' matches any record.
-        Public Function FindRecord(ByVal Records As List(Of String()), ByVal Start As Integer, ByVal Field As Integer, ByVal Filter As String) As Integer
-            For Index As Integer = Start To Records.Count - 1
-                If String.IsNullOrEmpty(Filter) OrElse String.Equals(Records(Index)(Field), Filter, StringComparison.OrdinalIgnoreCase) Then Return Index
-            Next
-            Return -1
-        End Function
-    End Module
-
-    Public Class Postoffice
+    ''' <summary>
+    ''' Steps through the records of one directory file whose first field equals a filter ("" any).
+    ''' </summary>
+    Public MustInherit Class DirectorySearch
         Public Host As String
-        Public Account As String
-        Public Name As String
-        Public Status As Integer
 
         Private Records As List(Of String())
         Private Position As Integer
@@ -43,22 +19,52 @@ Namespace CylaTia.Administration
         Public Sub SetHost()
         End Sub
 
-        Public Function FindFirstPostoffice() As Integer
-            Records = ReadRecords("Postoffices.txt")
+        Protected Function FindFirst(ByVal FileName As String, ByVal Filter As String) As String()
+            Records = New List(Of String())
+            Dim FilePath As String = Path.Combine(modConfig.GetMailConfigDirectory(""), FileName)
+            If File.Exists(FilePath) Then
+                For Each Line As String In File.ReadAllLines(FilePath)
+                    If Line.Trim().Length > 0 Then Records.Add(Line.Trim().Split(ControlChars.Tab))
+                Next
+            End If
             Position = -1
-            Return FindNextPostoffice()
+            Return FindNext(Filter)
+        End Function
+
+        ' The next matching record, or Nothing when none is left.
+        Protected Function FindNext(ByVal Filter As String) As String()
+            For Position = Position + 1 To Records.Count - 1
+                If String.IsNullOrEmpty(Filter) OrElse String.Equals(Records(Position)(0), Filter, StringComparison.OrdinalIgnoreCase) Then Return Records(Position)
+            Next
+            Return Nothing
+        End Function
+    End Class
+
+    Public Class Postoffice
+        Inherits DirectorySearch
+
+        Public Account As String
+        Public Name As String
+        Public Status As Integer
+
+        Public Function FindFirstPostoffice() As Integer
+            Return Fill(FindFirst("Postoffices.txt", Name))
         End Function
 
         Public Function FindNextPostoffice() As Integer
-            Position = FindRecord(Records, Position + 1, 0, Name)
-            If Position < 0 Then Return 0
-            Name = Records(Position)(0)
+            Return Fill(FindNext(Name))
+        End Function
+
+        Private Function Fill(ByVal Record As String()) As Integer
+            If Record Is Nothing Then Return 0
+            Name = Record(0)
             Return 1
         End Function
     End Class
 
     Public Class Mailbox
-        Public Host As String
+        Inherits DirectorySearch
+
         Public Postoffice As String
         Public MailboxName As String
         Public RedirectAddress As String
@@ -67,29 +73,25 @@ Namespace CylaTia.Administration
         Public Size As Integer
         Public Status As Integer
 
-        Private Records As List(Of String())
-        Private Position As Integer
-
-        Public Sub SetHost()
-        End Sub
-
         Public Function FindFirstMailbox() As Integer
-            Records = ReadRecords("Mailboxes.txt")
-            Position = -1
-            Return FindNextMailbox()
+            Return Fill(FindFirst("Mailboxes.txt", Postoffice))
         End Function
 
         Public Function FindNextMailbox() As Integer
-            Position = FindRecord(Records, Position + 1, 0, Postoffice)
-            If Position < 0 Then Return 0
-            Postoffice = Records(Position)(0)
-            MailboxName = Records(Position)(1)
+            Return Fill(FindNext(Postoffice))
+        End Function
+
+        Private Function Fill(ByVal Record As String()) As Integer
+            If Record Is Nothing Then Return 0
+            Postoffice = Record(0)
+            MailboxName = Record(1)
             Return 1
         End Function
     End Class
 
     Public Class Domain
-        Public Host As String
+        Inherits DirectorySearch
+
         Public AccountName As String
         Public DomainName As String
         Public Status As Integer
@@ -102,22 +104,17 @@ Namespace CylaTia.Administration
         Public AliasMode As Integer
         Public AliasName As String
 
-        Private Records As List(Of String())
-        Private Position As Integer
-
-        Public Sub SetHost()
-        End Sub
-
         Public Function FindFirstDomain() As Integer
-            Records = ReadRecords("Domains.txt")
-            Position = -1
-            Return FindNextDomain()
+            Return Fill(FindFirst("Domains.txt", ""))
         End Function
 
         Public Function FindNextDomain() As Integer
-            Position = FindRecord(Records, Position + 1, 0, "")
-            If Position < 0 Then Return 0
-            DomainName = Records(Position)(0)
+            Return Fill(FindNext(""))
+        End Function
+
+        Private Function Fill(ByVal Record As String()) As Integer
+            If Record Is Nothing Then Return 0
+            DomainName = Record(0)
             Return 1
         End Function
     End Class
