@@ -21,6 +21,14 @@ Namespace CylaTia.Platform
             End Get
         End Property
 
+        ''' <summary>
+        ''' The records of the file, each as lookup name, target host and port; none without it.
+        ''' </summary>
+        Friend Shared Function ReadRecords() As List(Of String())
+            If Not File.Exists(RecordsFile) Then Return New List(Of String())
+            Return File.ReadAllLines(RecordsFile).Select(Function(Line) Line.Split(ControlChars.Tab)).Where(Function(Fields) Fields.Length = 3).ToList()
+        End Function
+
         Public Shared Function GetAutoDiscoverLookupForDomain(ByVal Domain As String) As String
             Return "_autodiscover._tcp." & Domain
         End Function
@@ -38,9 +46,9 @@ Namespace CylaTia.Platform
         ''' </summary>
         Public Sub ConfigureSRVRecord(ByVal DomainName As String, ByVal LookupName As String, ByVal TargetHost As String, ByVal Port As Integer)
             If Not File.Exists(RecordsFile) Then Throw New Exception("Invalid namespace: the DNS server was not found.")
-            Dim Lines As List(Of String) = File.ReadAllLines(RecordsFile).Where(Function(Line) Not Line.StartsWith(LookupName & ControlChars.Tab, StringComparison.OrdinalIgnoreCase)).ToList()
-            Lines.Add(String.Join(ControlChars.Tab, LookupName, TargetHost, Port))
-            File.WriteAllLines(RecordsFile, Lines)
+            Dim Records As List(Of String()) = ReadRecords().Where(Function(Record) Not String.Equals(Record(0), LookupName, StringComparison.OrdinalIgnoreCase)).ToList()
+            Records.Add({LookupName, TargetHost, CStr(Port)})
+            File.WriteAllLines(RecordsFile, Records.Select(Function(Record) String.Join(ControlChars.Tab, Record)))
         End Sub
     End Class
 
@@ -63,7 +71,7 @@ Namespace CylaTia.Platform
 
         Public Function Resolve(ByVal Request As IRequest, Optional ByVal CancellationToken As CancellationToken = Nothing) As Task(Of IResponse) Implements IRequestResolver.Resolve
             Dim Answer As Response = Response.FromRequest(Request)
-            Dim Records As String()() = If(File.Exists(DNSManagement.RecordsFile), File.ReadAllLines(DNSManagement.RecordsFile).Select(Function(Line) Line.Split(ControlChars.Tab)).Where(Function(Fields) Fields.Length = 3).ToArray(), New String()() {})
+            Dim Records As List(Of String()) = DNSManagement.ReadRecords()
             For Each Question As Question In Request.Questions
                 If Question.Type = RecordType.SRV Then
                     For Each Fields As String() In Records.Where(Function(Record) String.Equals(Record(0), Question.Name.ToString(), StringComparison.OrdinalIgnoreCase))
