@@ -124,6 +124,7 @@ Public Class AutoDiscoverConfiguration
         Wizard = New ConfigurationWizard.ActiveSyncConfigurationWizard("")
         With Wizard
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 

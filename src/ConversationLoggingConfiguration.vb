@@ -45,9 +45,9 @@ Public Class ConversationLoggingConfiguration
     Private Sub ClearLogsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearLogsButton.Click
         ' Uses the path as currently typed, even if it has not been saved yet. Files and
         ' subfolders are deleted, but the folder itself is kept.
-        Dim InputDirectory As New IO.DirectoryInfo(OutputPath.Text)
-
         Try
+            Dim InputDirectory As New IO.DirectoryInfo(OutputPath.Text)
+
             For Each LogFile As IO.FileInfo In InputDirectory.GetFiles
                 LogFile.Delete()
             Next

@@ -104,7 +104,8 @@ Public Class DeviceManagement
     End Sub
 
     ''' <summary>
-    ''' Sets the flag the population loops check, then waits for the thread to end.
+    ''' Sets the flag the population loops check, then waits for the thread to end. Messages are
+    ''' processed while waiting, because the thread may be in Invoke, waiting for a row to be added.
     ''' </summary>
     Private Sub AbortDevicesListPopulation()
 
@@ -112,7 +113,9 @@ Public Class DeviceManagement
             AndAlso Me.PopulateDevicesListThread.IsAlive Then
 
             Me.AbortPopulation = True
-            Me.PopulateDevicesListThread.Join()
+            Do Until Me.PopulateDevicesListThread.Join(10)
+                Application.DoEvents()
+            Loop
         End If
     End Sub
 

@@ -53,8 +53,9 @@ Public Class DnsConfiguration
             If PopulateDomainsListThread.IsAlive Then
                 AbortPopulation = True
                 ' Join blocks until the thread notices the flag. Rows it has already posted with
-                ' BeginInvoke still run afterwards.
+                ' BeginInvoke are then run, before the list is cleared.
                 PopulateDomainsListThread.Join() ' Wait for it to terminate.
+                Application.DoEvents()
             End If
         End If
     End Sub
@@ -63,7 +64,7 @@ Public Class DnsConfiguration
         ' InputBox returns an empty string on Cancel, so cancelling clears the server and stores
         ' mode 0.
         DNSServer = InputBox("Please enter the TCP/IP address of your DNS Server (IPv4 Eg: 127.0.0.1)." & vbCrLf & vbCrLf &
-                             "You can leave it blank to use default settings.", DNSServer)
+                             "You can leave it blank to use default settings.", , DNSServer)
 
         If DNSServer.Length > 0 Then
             RegistryAccess.SetRegistryString("SOFTWARE\CylaTia\CylaTia", _
@@ -458,6 +459,7 @@ Public Class DnsConfiguration
             Dim MailDomain As String = DomainsList.SelectedItems(0).Text
             Dim Wizard As New ActiveSyncConfigurationWizard(MailDomain)
             Wizard.ShowDialog()
+            Wizard.Dispose()
         End If
     End Sub
 End Class

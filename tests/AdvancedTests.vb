@@ -62,5 +62,9 @@ Public Class AdvancedTests
         Logging.ClearLogsButton.PerformClick()
         Assert.True(Directory.Exists(Logs))
         Assert.Empty(Directory.GetFileSystemEntries(Logs))
+
+        ' A cleared path is reported in a message, not thrown.
+        Logging.OutputPath.Text = ""
+        WithDialogs(Sub() Logging.ClearLogsButton.PerformClick(), Answer(DialogResult.OK))
     End Sub
 End Class

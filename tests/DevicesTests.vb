@@ -45,6 +45,26 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
+    Public Sub ChangingTheFilterWhileARowIsBeingAddedDoesNotHang()
+        Dim Devices As DeviceManagement = ShowDevices()
+        ' A wait that hangs is interrupted, so the test fails instead.
+        Dim TestThread As Threading.Thread = Threading.Thread.CurrentThread
+        Dim Done As New Threading.ManualResetEvent(False)
+        Dim Watchdog As New Threading.Thread(Sub() If Not Done.WaitOne(20000) Then TestThread.Interrupt())
+        Watchdog.Start()
+        Try
+            ' The PO2 population is adding its row when the second change stops it.
+            Devices.PostofficeFilterDropDownList.SelectedIndex = 2
+            Devices.PostofficeFilterDropDownList.SelectedIndex = 0
+        Finally
+            Done.Set()
+            Pump()
+        End Try
+        Pump(Function() Devices.DevicesList.Items.Count = 2)
+        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|"}, Rows(Devices))
+    End Sub
+
+    <Fact>
     Public Sub RemoteWipeWritesPendingAndCancelRemovesIt()
         Dim Devices As DeviceManagement = ShowDevices()
         SelectDevice(Devices, "DEV1")

@@ -66,8 +66,23 @@ Public Class DomainsTests
         WaitForScan(Domains)
         Assert.NotEqual("mail.example.test (SRV)", Domains.DomainsList.Items(0).SubItems(1).Text)
 
+        ' The prompt opens with the server in use, which OK keeps.
+        Dim Shown As String = Nothing
+        WithDialogs(Sub() DoubleClick(Domains.DNSServerText),
+                    Sub(Dialog)
+                        Shown = Dialog.Controls.OfType(Of TextBox)().First().Text
+                        Dialog.DialogResult = DialogResult.OK
+                    End Sub)
+        Assert.Equal("127.0.0.2", Shown)
+        Assert.Equal("127.0.0.2", RegistryValue("AutoDiscover DNS Server"))
+        Assert.Equal(2, RegistryValue("AutoDiscover DNS Server Detection Mode"))
+
         ' Left blank, the prompt stores detection mode 0.
-        WithDialogs(Sub() DoubleClick(Domains.DNSServerText), Answer(DialogResult.OK))
+        WithDialogs(Sub() DoubleClick(Domains.DNSServerText),
+                    Sub(Dialog)
+                        Dialog.Controls.OfType(Of TextBox)().First().Text = ""
+                        Dialog.DialogResult = DialogResult.OK
+                    End Sub)
         Assert.Equal(0, RegistryValue("AutoDiscover DNS Server Detection Mode"))
     End Sub
 
