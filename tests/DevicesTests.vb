@@ -11,10 +11,6 @@ Public Class DevicesTests
         Return Devices
     End Function
 
-    Private Shared Function Rows(ByVal Devices As DeviceManagement) As String()
-        Return Devices.DevicesList.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(S) S.Text))).ToArray()
-    End Function
-
     Private Shared Sub SelectDevice(ByVal Devices As DeviceManagement, ByVal DeviceId As String)
         Devices.DevicesList.Items.Cast(Of ListViewItem)().First(Function(Item) Item.SubItems(2).Text = DeviceId).Selected = True
         Pump()
@@ -35,13 +31,13 @@ Public Class DevicesTests
     <Fact>
     Public Sub ListsOneRowPerDeviceAndTheFilterNarrowsIt()
         Dim Devices As DeviceManagement = ShowDevices()
-        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|"}, Rows(Devices))
+        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|"}, Rows(Devices.DevicesList))
         Assert.Equal({"All", "PO1", "PO2"}, Devices.PostofficeFilterDropDownList.Items.Cast(Of Object)().Select(Function(Item) Item.ToString()).ToArray())
 
         Devices.PostofficeFilterDropDownList.SelectedIndex = 2
         Pump(Function() Devices.DevicesList.Items.Count = 1)
         Pump()
-        Assert.Equal({"bob|PO2|DEV2|"}, Rows(Devices))
+        Assert.Equal({"bob|PO2|DEV2|"}, Rows(Devices.DevicesList))
     End Sub
 
     <Fact>
@@ -61,7 +57,7 @@ Public Class DevicesTests
             Pump()
         End Try
         Pump(Function() Devices.DevicesList.Items.Count = 2)
-        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|"}, Rows(Devices))
+        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|"}, Rows(Devices.DevicesList))
     End Sub
 
     <Fact>
@@ -102,7 +98,7 @@ Public Class DevicesTests
         ' A RemoteWipe element under another root is not the device's status.
         WriteConfig("ActiveSync/PO1/sales/DEV1/State.xml", "<Other><RemoteWipe>Pending</RemoteWipe></Other>")
         Dim Devices As DeviceManagement = ShowDevices()
-        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|Pending"}, Rows(Devices))
+        Assert.Equal({"sales|PO1|DEV1|", "bob|PO2|DEV2|Pending"}, Rows(Devices.DevicesList))
     End Sub
 
     <Fact>
@@ -112,7 +108,7 @@ Public Class DevicesTests
         Devices.ClearSynchronisationDataButton.PerformClick()
         Assert.False(Directory.Exists(ConfigPath("ActiveSync", "PO1", "sales", "DEV1")))
         Assert.True(Directory.Exists(ConfigPath("ActiveSync", "PO1", "sales")))
-        Assert.Equal({"bob|PO2|DEV2|"}, Rows(Devices))
+        Assert.Equal({"bob|PO2|DEV2|"}, Rows(Devices.DevicesList))
         Assert.False(Devices.ClearSynchronisationDataButton.Enabled)
     End Sub
 

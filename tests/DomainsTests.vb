@@ -20,10 +20,6 @@ Public Class DomainsTests
         Pump(Function() Domains.RefreshDomainsButton.Enabled AndAlso Domains.DomainsList.Items.Count = 3 AndAlso Domains.DomainsList.Items.Cast(Of ListViewItem)().All(Function(Item) Item.SubItems.Count = 3))
     End Sub
 
-    Private Shared Function Rows(ByVal Domains As DnsConfiguration) As String()
-        Return Domains.DomainsList.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(S) S.Text))).ToArray()
-    End Function
-
     Private Shared Sub SelectDomain(ByVal Domains As DnsConfiguration, ByVal Name As String)
         Domains.DomainsList.Items.Cast(Of ListViewItem)().First(Function(Item) Item.Text = Name).Selected = True
         Pump()
@@ -34,7 +30,7 @@ Public Class DomainsTests
         WriteConfig("SrvRecords.txt", "_autodiscover._tcp.example.test" & vbTab & "mail.example.test" & vbTab & "443", "_autodiscover._tcp.other.test" & vbTab & "web.other.test" & vbTab & "80")
         Dim Domains As DnsConfiguration = ShowDomains()
         ' The host loses the root dot the answer carries; only port 443 counts as SSL.
-        Assert.Equal({"example.test|mail.example.test (SRV)|Yes", "other.test|web.other.test (SRV)|No", "third.test||"}, Rows(Domains))
+        Assert.Equal({"example.test|mail.example.test (SRV)|Yes", "other.test|web.other.test (SRV)|No", "third.test||"}, Rows(Domains.DomainsList))
         Assert.Equal("Using 127.0.0.1 for DNS Resolution (double click to change).", Domains.DNSServerText.Text)
     End Sub
 
@@ -103,7 +99,7 @@ Public Class DomainsTests
         Assert.Equal("other.test", Shown)
         Assert.Contains("_autodiscover._tcp.other.test" & vbTab & "mail.example.test" & vbTab & "80", File.ReadAllLines(ConfigPath("SrvRecords.txt")))
         WaitForScan(Domains)
-        Assert.Equal("other.test|mail.example.test (SRV)|No", Rows(Domains)(1))
+        Assert.Equal("other.test|mail.example.test (SRV)|No", Rows(Domains.DomainsList)(1))
     End Sub
 
     <Fact>
@@ -120,7 +116,7 @@ Public Class DomainsTests
         Dim Seen = WithDialogs(Sub() Domains.AutoConfigureMailDomainButton.PerformClick(), Answer(DialogResult.OK))
         Assert.StartsWith("Automatic ActiveSync Configuration completed successfully.", Seen(0))
         Pump(Function() Domains.DomainsList.Items(2).SubItems(1).Text <> "")
-        Assert.Equal("third.test|mail.example.test (SRV)|Yes", Rows(Domains)(2))
+        Assert.Equal("third.test|mail.example.test (SRV)|Yes", Rows(Domains.DomainsList)(2))
         Dim Sites = XDocument.Load(ConfigPath("Sites.xml")).Root
         Assert.Equal({"/Microsoft-Server-ActiveSync", "/autodiscover"}, Sites.<Site>.First().<Application>.Select(Function(A) A.@Path).ToArray())
         Assert.Empty(Sites.<Site>.ElementAt(1).<Application>)

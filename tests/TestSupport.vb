@@ -139,6 +139,13 @@ Public MustInherit Class TestSupport
         Return Sub(Dialog) Dialog.DialogResult = Result
     End Function
 
+    ''' <summary>
+    ''' Each row of List as its columns' texts joined by "|".
+    ''' </summary>
+    Protected Shared Function Rows(ByVal List As ListView) As String()
+        Return List.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(S) S.Text))).ToArray()
+    End Function
+
     Protected Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
         Return DirectCast(Parent.Controls.Find(Name, True).First(), T)
     End Function

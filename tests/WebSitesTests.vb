@@ -11,10 +11,6 @@ Public Class WebSitesTests
         Return Form.IisIntegration
     End Function
 
-    Private Shared Function Rows(ByVal Sites As IisIntegration) As String()
-        Return Sites.WebSitesList.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(S) S.Text))).ToArray()
-    End Function
-
     Private Function Applications(ByVal Site As String) As String()
         Return XDocument.Load(ConfigPath("Sites.xml")).Root.<Site>.First(Function(S) S.@Name = Site).<Application>.Select(Function(A) A.@Path).ToArray()
     End Function
@@ -22,9 +18,9 @@ Public Class WebSitesTests
     <Fact>
     Public Sub ListsTheSslSitesAndTheCheckboxWidensTheList()
         Dim Sites As IisIntegration = ShowSites()
-        Assert.Equal({"Mail|mail.example.test||"}, Rows(Sites))
+        Assert.Equal({"Mail|mail.example.test||"}, Rows(Sites.WebSitesList))
         Sites.ShowNonSSLSitesCheckbox.Checked = True
-        Assert.Equal({"Mail|mail.example.test||", "Plain|||"}, Rows(Sites))
+        Assert.Equal({"Mail|mail.example.test||", "Plain|||"}, Rows(Sites.WebSitesList))
         Assert.False(Sites.InstallActiveSyncButton.Enabled)
     End Sub
 
@@ -35,16 +31,16 @@ Public Class WebSitesTests
         Pump()
         Sites.InstallActiveSyncButton.PerformClick()
         Assert.Equal({"/Microsoft-Server-ActiveSync"}, Applications("Mail"))
-        Assert.Equal("Mail|mail.example.test|Installed|", Rows(Sites)(0))
+        Assert.Equal("Mail|mail.example.test|Installed|", Rows(Sites.WebSitesList)(0))
         Pump()
         Assert.False(Sites.InstallActiveSyncButton.Visible)
 
         Sites.InstallAutoDiscoverButton.PerformClick()
-        Assert.Equal("Mail|mail.example.test|Installed|Installed", Rows(Sites)(0))
+        Assert.Equal("Mail|mail.example.test|Installed|Installed", Rows(Sites.WebSitesList)(0))
         Pump()
         Sites.UninstallActiveSyncButton.PerformClick()
         Assert.Equal({"/autodiscover"}, Applications("Mail"))
-        Assert.Equal("Mail|mail.example.test||Installed", Rows(Sites)(0))
+        Assert.Equal("Mail|mail.example.test||Installed", Rows(Sites.WebSitesList)(0))
     End Sub
 
     <Fact>
@@ -59,7 +55,7 @@ Public Class WebSitesTests
 
         WithDialogs(Sub() Sites.InstallAutoDiscoverButton.PerformClick(), Answer(DialogResult.Yes))
         Assert.Equal({"/autodiscover"}, Applications("Plain"))
-        Assert.Equal("Plain|||Installed", Rows(Sites)(1))
+        Assert.Equal("Plain|||Installed", Rows(Sites.WebSitesList)(1))
     End Sub
 
     <Fact>
