@@ -224,7 +224,7 @@ Public Class IisIntegration
     Private Delegate Sub ForEachSelectionSiteActionDelegate(SelectedSite As WebSiteDetails,  _
                                                            ListItem As ListViewItem)
 
-    Private Sub ForEachSelectedDevice(Action As ForEachSelectionSiteActionDelegate)
+    Private Sub ForEachSelectedSite(Action As ForEachSelectionSiteActionDelegate)
 
         ' MultiSelect is off, so this runs at most once; with no selection it does nothing.
         For Each SiteListItem As ListViewItem In WebSitesList.SelectedItems()
@@ -235,7 +235,7 @@ Public Class IisIntegration
     End Sub
 
     Private Sub ShowCertificate(SelectedSite As WebSiteDetails,  _
-                                SelectedDevice As ListViewItem)
+                                SiteListItem As ListViewItem)
 
         MessageBox.Show("Certificate Details: " & SelectedSite.SSLCertificateSubject, "SSL Certificate", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -244,7 +244,7 @@ Public Class IisIntegration
     Private Sub WebSitesList_MouseDoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) _
                                                         Handles WebSitesList.MouseDoubleClick
 
-        ForEachSelectedDevice(AddressOf ShowCertificate)
+        ForEachSelectedSite(AddressOf ShowCertificate)
 
     End Sub
 
