@@ -23,7 +23,7 @@ Public Class DnsConfiguration
     ''' </summary>
     Private AbortPopulation As Boolean = False
     Private DNSManager As DNSManagement
-    Private AC As CylaTia.Installation.ActiveSyncSiteManager
+    Private EASSiteManager As CylaTia.Installation.ActiveSyncSiteManager
 
     Private Delegate Sub SetButtonsStatusDelegate(ByVal RefreshEnabled As Boolean)
     Private Delegate Function AddDomainToDomainsListDelegate(ByVal Domain As DomainDetails) As ListViewItem
@@ -354,10 +354,10 @@ Public Class DnsConfiguration
         ' Must exist before RefreshDomainsList, because the population thread connects through it.
         DNSManager = New DNSManagement
 
-        ' Without an installed web server no scan starts and AC stays Nothing. The Configure and
-        ' Auto Configure handlers then do nothing.
+        ' Without an installed web server no scan starts and EASSiteManager stays Nothing. The
+        ' Configure and Auto Configure handlers then do nothing.
         If WebServerManagement.GetInstalledServerTypes.Count > 0 Then
-            AC = New CylaTia.Installation.ActiveSyncSiteManager
+            EASSiteManager = New CylaTia.Installation.ActiveSyncSiteManager
             DomainsList.SmallImageList = New ImageList
 
             DomainsList.SmallImageList.Images.Add(Icons.LoadIcon("Images_Small_Domain.png"))
@@ -377,9 +377,9 @@ Public Class DnsConfiguration
     End Sub
 
     Private Sub ConfigureSelectedDomainsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigureSelectedDomainsButton.Click
-        If AC IsNot Nothing Then
+        If EASSiteManager IsNot Nothing Then
             ' When no eligible site is found, the dialog opens with an empty host and SSL off.
-            Dim Site As CylaTia.Installation.WebSiteDetails = AC.GetFirstElegableEASSite(CylaTia.Installation.ActiveSyncSiteManager.EligibilityRequirement.IsSecure)
+            Dim Site As CylaTia.Installation.WebSiteDetails = EASSiteManager.GetFirstElegableEASSite(CylaTia.Installation.ActiveSyncSiteManager.EligibilityRequirement.IsSecure)
             Dim HostName As String = ""
             Dim SupportsSSL As Boolean = False
 
@@ -419,14 +419,14 @@ Public Class DnsConfiguration
     End Sub
 
     Private Sub AutoConfigureMailDomainButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoConfigureMailDomainButton.Click
-        If AC IsNot Nothing Then
+        If EASSiteManager IsNot Nothing Then
             Dim DomainNames As New Generic.List(Of String)
             For Each Item As ListViewItem In DomainsList.SelectedItems
                 DomainNames.Add(Item.Text)
             Next
 
             ' A null or empty result means success.
-            Dim AutoConfigurationError As String = AC.AutoConfigureDefaultAutoDiscoverConfiguration(DNSManager, DomainNames)
+            Dim AutoConfigurationError As String = EASSiteManager.AutoConfigureDefaultAutoDiscoverConfiguration(DNSManager, DomainNames)
 
             If Not String.IsNullOrEmpty(AutoConfigurationError) Then
                 MessageBox.Show(AutoConfigurationError, "Could Not AutoConfigure", MessageBoxButtons.OK, MessageBoxIcon.Stop)
