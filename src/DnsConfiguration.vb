@@ -244,13 +244,13 @@ Public Class DnsConfiguration
         Catch ex As System.Net.Sockets.SocketException
             ' The error text is put in HostName so it appears in the host column, followed by "
             ' (SRV)".
-            Domain.HostName = (ex.Message)
-        Catch ex2 As Exception
-            Domain.HostName = (ex2.Message)
+            Domain.HostName = ex.Message
+        Catch ex As Exception
+            Domain.HostName = ex.Message
         End Try
 
         ' Inform the thread to update the form.
-        [BeginInvoke](New UpdateDomainInDomainsListDelegate(AddressOf UpdateDomainInDomainsList), Domain)
+        BeginInvoke(New UpdateDomainInDomainsListDelegate(AddressOf UpdateDomainInDomainsList), Domain)
     End Sub
 
     Private Function AddDomainToDomainsList(ByVal Domain As DomainDetails) As ListViewItem
@@ -324,13 +324,13 @@ Public Class DnsConfiguration
                         ' The port is 443 when SSL is chosen, otherwise 80.
                         DNSManager.ConfigureSRVRecord(DomainName, DNSManagement.GetAutoDiscoverLookupForDomain(DomainName), AutodiscoverHost, IIf(UsesSSL, 443, 80))
                     Next Item
-                Catch ex2 As Exception
+                Catch ex As Exception
                     ' A failure whose message starts with "Invalid namespace" is reported as
                     ' Microsoft DNS not being installed.
-                    If ex2.Message.StartsWith("Invalid namespace") Then
+                    If ex.Message.StartsWith("Invalid namespace") Then
                         FailureMessage = "Microsoft DNS is not installed on this machine; automatic configuration can only be achieve for machines which have Microsoft DNS installed."
                     Else
-                        FailureMessage = String.Format("Configuration attempt failed: {0}.", ex2.Message)
+                        FailureMessage = String.Format("Configuration attempt failed: {0}.", ex.Message)
                     End If
                 End Try
 
