@@ -23,7 +23,7 @@ Partial Class DnsConfiguration
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DnsConfiguration))
-        Me.DncConfigurationContainer = New System.Windows.Forms.GroupBox
+        Me.DnsConfigurationContainer = New System.Windows.Forms.GroupBox
         Me.RootLayout = New System.Windows.Forms.TableLayoutPanel
         Me.DomainsList = New System.Windows.Forms.ListView
         Me.DomainNameColumn = New System.Windows.Forms.ColumnHeader
@@ -38,22 +38,22 @@ Partial Class DnsConfiguration
         Me.DNSServerText = New System.Windows.Forms.Label
         Me.lblDNSServer = New System.Windows.Forms.Label
         Me.LaunchWizardButton = New System.Windows.Forms.Button
-        Me.DncConfigurationContainer.SuspendLayout()
+        Me.DnsConfigurationContainer.SuspendLayout()
         Me.RootLayout.SuspendLayout()
         Me.ButtonsLayout.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'DncConfigurationContainer
+        'DnsConfigurationContainer
         '
-        Me.DncConfigurationContainer.Controls.Add(Me.RootLayout)
-        Me.DncConfigurationContainer.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DncConfigurationContainer.Location = New System.Drawing.Point(0, 0)
-        Me.DncConfigurationContainer.Name = "DncConfigurationContainer"
-        Me.DncConfigurationContainer.Size = New System.Drawing.Size(670, 379)
-        Me.DncConfigurationContainer.TabIndex = 0
-        Me.DncConfigurationContainer.TabStop = False
-        Me.DncConfigurationContainer.Text = "Mail Domain Configuration"
+        Me.DnsConfigurationContainer.Controls.Add(Me.RootLayout)
+        Me.DnsConfigurationContainer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DnsConfigurationContainer.Location = New System.Drawing.Point(0, 0)
+        Me.DnsConfigurationContainer.Name = "DnsConfigurationContainer"
+        Me.DnsConfigurationContainer.Size = New System.Drawing.Size(670, 379)
+        Me.DnsConfigurationContainer.TabIndex = 0
+        Me.DnsConfigurationContainer.TabStop = False
+        Me.DnsConfigurationContainer.Text = "Mail Domain Configuration"
         '
         'RootLayout
         '
@@ -197,10 +197,10 @@ Partial Class DnsConfiguration
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.Controls.Add(Me.DncConfigurationContainer)
+        Me.Controls.Add(Me.DnsConfigurationContainer)
         Me.Name = "DnsConfiguration"
         Me.Size = New System.Drawing.Size(670, 379)
-        Me.DncConfigurationContainer.ResumeLayout(False)
+        Me.DnsConfigurationContainer.ResumeLayout(False)
         Me.RootLayout.ResumeLayout(False)
         Me.RootLayout.PerformLayout()
         Me.ButtonsLayout.ResumeLayout(False)
@@ -209,7 +209,7 @@ Partial Class DnsConfiguration
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents DncConfigurationContainer As System.Windows.Forms.GroupBox
+    Friend WithEvents DnsConfigurationContainer As System.Windows.Forms.GroupBox
     Friend WithEvents RootLayout As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents ExplanationLabel As System.Windows.Forms.Label
     Friend WithEvents DomainsList As System.Windows.Forms.ListView
