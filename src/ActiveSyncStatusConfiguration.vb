@@ -33,10 +33,10 @@ Public Class ActiveSyncStatusConfiguration
     Public Overrides Sub ApplyChanges()
 
         ' The setting is written before the reload flag so the service rereads the new value.
-        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync", IIf(ActiveSyncEnabledCheckbox.Checked = True, 1, 0), -2147483646)
+        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync", IIf(ActiveSyncEnabledCheckbox.Checked = True, 1, 0), &H80000002)
 
         'Indicate to the service that the settings need to be reloaded.
-        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync Reload", 1L, -2147483646)
+        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync Reload", 1L, &H80000002)
 
     End Sub
 
