@@ -362,11 +362,7 @@ Public Class DeviceManagement
         Me.DevicesList.Items.Remove(SelectedDevice)
     End Sub
 
-    ''' <summary>
-    ''' Arguments bind by position, not by the names declared here: handlers receive postoffice
-    ''' first, then mailbox, device ID and the list row.
-    ''' </summary>
-    Private Delegate Sub ForEachSelectionDeviceActionDelegate(ByVal Mailbox As String, ByVal Postoffice As String, ByVal DeviceId As String, ByVal ListItem As ListViewItem)
+    Private Delegate Sub ForEachSelectionDeviceActionDelegate(ByVal Postoffice As String, ByVal Mailbox As String, ByVal DeviceId As String, ByVal ListItem As ListViewItem)
 
     ''' <summary>
     ''' Subitem indexes 0, 1 and 2 follow the column order AddDeviceToDevicesList writes: mailbox,
