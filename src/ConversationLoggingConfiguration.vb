@@ -33,7 +33,7 @@ Public Class ConversationLoggingConfiguration
         RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync Debug", CLng(IIf(ActiveSyncLoggingEnabled.Checked, 1, 0)), &H80000002)
         RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "AutoDiscoverDebug", CLng(IIf(AutoDiscoverLoggingEnabled.Checked, 1, 0)), &H80000002)
         RegistryAccess.SetRegistryString("SOFTWARE\CylaTia\CylaTia", "ActiveSync Debug Path", OutputPath.Text, &H80000002)
-        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync Debug Filter Mode", CLng(FilteringMode.SelectedIndex), &H80000002)
+        RegistryAccess.SetRegistryLong("SOFTWARE\CylaTia\CylaTia", "ActiveSync Debug Filter Mode", FilteringMode.SelectedIndex, &H80000002)
         RegistryAccess.SetRegistryString("SOFTWARE\CylaTia\CylaTia", "ActiveSync Debug Filter", FilterText.Text, &H80000002)
     End Sub
 
