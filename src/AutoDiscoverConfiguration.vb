@@ -57,15 +57,12 @@ Public Class AutoDiscoverConfiguration
             Case 1
                 ' For example, "mail" previews as "mail.example.com".
                 DomainModeValue = String.Format("{0}.{1}", DomainValue.Text, DomainExample)
-                Exit Select
 
             Case 2
                 DomainModeValue = DomainValue.Text
-                Exit Select
 
             Case Else
                 DomainModeValue = DomainExample
-                Exit Select
 
         End Select
 
